@@ -49,7 +49,7 @@ case "$1" in
   start) install; start ;;
   stop) stop ;;
   test) install; start
-    export SITE_URL=http://127.0.0.1:$PORT SITE_DIR=$SITE
+    export SITE_URL=http://127.0.0.1:$PORT
     status=0; dotnet test tests -nologo || status=$?; stop; exit $status ;;
   *) echo "usage: $0 start|stop|test"; exit 2 ;;
 esac

@@ -64,14 +64,14 @@
                 $("#DdlOutlet").load(url, function (data) {
                     SetSessionOutletName();
                                                           
-                    if (''.length == 0 && localStorage.LLOuName) {
-                $('#lbloutletName').text(localStorage.LLOuName);
+                    if (''.length == 0) {
+                $('#lbloutletName').text(localStorage.LLOuName || 'Select Outlet');
             }
         });
 
         // Selects the session outlet, or the one kept in localStorage when the session has none.
         function SelectSessionOutlet() {
-                                                                                                                                                                                                                                                                                                                                                                                                                                                                                                                                                                                                                                                                                                         
+                                                                                                                                                                                                                                                                                                                                                                                                                                                                                                                                                                                                                                                                                                               
             if ('');
             }
         }
