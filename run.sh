@@ -3,7 +3,7 @@
 # ./run.sh start - installs what is needed, builds and starts the site with the sample data
 set -e
 cd "$(dirname "$0")"
-ROOT=$PWD SITE=$PWD/site RUN=$PWD/.run PORT=${PORT:-8080}
+SITE=$PWD/site RUN=$PWD/.run PORT=${PORT:-8080}
 
 install() {
   command -v fastcgi-mono-server4 nginx sqlite3 chromedriver x86_64-w64-mingw32-windres cpp >/dev/null 2>&1 || {

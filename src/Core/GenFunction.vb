@@ -31,10 +31,11 @@ Namespace Cylaza.Sysatro.CAS.Core
         Public Sub AddToLogFile(ByVal message As String, ByVal ex As Exception, ByVal userCode As String, ByVal remarks As String)
             If TypeOf ex Is Threading.ThreadAbortException Then Return
             Dim folder As String = HttpContext.Current.Server.MapPath(ConfigurationManager.AppSettings("LogFolder"))
+            Dim now As DateTime = DateTime.Now
             SyncLock _logLock
                 Directory.CreateDirectory(folder)
-                File.AppendAllText(Path.Combine(folder, "Error_" & DateTime.Now.ToString("yyyyMMdd") & ".log"), _
-                                   DateTime.Now.ToString("yyyy-MM-dd HH:mm:ss") & " " & message & " " & userCode & " " & remarks & _
+                File.AppendAllText(Path.Combine(folder, "Error_" & now.ToString("yyyyMMdd") & ".log"), _
+                                   now.ToString("yyyy-MM-dd HH:mm:ss") & " " & message & " " & userCode & " " & remarks & _
                                    Environment.NewLine & ex.ToString() & Environment.NewLine)
             End SyncLock
         End Sub
