@@ -6,7 +6,7 @@ cd "$(dirname "$0")"
 SITE=$PWD/site RUN=$PWD/.run PORT=${PORT:-8080}
 
 install() {
-  command -v fastcgi-mono-server4 nginx sqlite3 chromedriver x86_64-w64-mingw32-windres cpp >/dev/null 2>&1 || {
+  which fastcgi-mono-server4 nginx sqlite3 chromedriver x86_64-w64-mingw32-windres cpp >/dev/null 2>&1 || {
     apt-get update -q
     DEBIAN_FRONTEND=noninteractive apt-get install -y -q mono-complete mono-fastcgi-server4 nginx sqlite3 \
       binutils-mingw-w64-x86-64 cpp chromium chromium-driver
