@@ -83,9 +83,8 @@ Partial Class Laundry_LaundyHome
                 For Each rowMenu As DataRow In _dtMenus.Select()
 
                     _Menuordtopheader = CType(rowMenu("MenuUrl"), String)
-                    ' Appends "?Module=" directly, so a MenuUrl that already has a query string
-                    ' gets a second "?".
-                    _Menuordtopheader = _Menuordtopheader & "?Module=" & rowMenu("Module")
+                    ' Adds Module with "&" when MenuUrl already has a query string, else with "?".
+                    _Menuordtopheader = _Menuordtopheader & If(_Menuordtopheader.IndexOf("?") > -1, "&", "?") & "Module=" & rowMenu("Module")
                     ' Mid caps the shown name at 38 characters.
                     _sbMenu.AppendLine("<li><a href='" & _Menuordtopheader & "'  id='" & rowMenu("MenuId") & "' data-index='" & _Menu_idx & "'>" & Mid(rowMenu("MenuName").ToString(), 1, 38) & "</a></li>")
                     _Menu_idx = _Menu_idx + 1
@@ -170,11 +169,12 @@ Partial Class Laundry_LaundyHome
             Next
             If _lastMenuGroupId > 0 Then
                 _sbMenu.AppendLine("</article>")
+                _sbMenu.AppendLine("</div>")
             End If
             If _dtMenus.Rows.Count > 0 Then
                 menuContainer.InnerHtml = _sbMenu.ToString
             Else
-                menuContainer.InnerHtml = "<div style='margin-top:10px;padding-left:10px;font-size:12px;'>There is no menu available for you. You have no rights !<div>"
+                menuContainer.InnerHtml = "<div style='margin-top:10px;padding-left:10px;font-size:12px;'>There is no menu available for you. You have no rights !</div>"
             End If
             ' Always assigned, so an empty or failed menu load leaves the toolbar with no buttons.
             ToolBar1.ToolButtonList = _ToolButtonList
