@@ -26,11 +26,11 @@ Partial Class Laundry_LaundyHome
             LoadTopMenu()
             LoadMenu()
             Dim _dt As New DataTable
-            Dim _Blllaun As New LaundryBLL
+            Dim _laundryBll As New LaundryBLL
             ' Runs on every request, so the default outlet overwrites any outlet kept in Session.
             ' Only the first row is used, and a null OU_CODE leaves the earlier session values in
             ' place.
-            _dt = _Blllaun.GetDfltOUCInfo(Session("HoCode"))
+            _dt = _laundryBll.GetDfltOUCInfo(Session("HoCode"))
 
             If _dt.Rows.Count > 0 Then
                 If Not IsDBNull(_dt.Rows(0).Item("OU_CODE")) Then
@@ -68,7 +68,7 @@ Partial Class Laundry_LaundyHome
         Dim _MenuBllObj As New MenuBLL
         _dtMenus = New DataTable
         Dim _sbMenu As New StringBuilder
-        Dim _Menuordtopheader As String = ""
+        Dim _topMenuUrl As String = ""
         Try
             _dtMenus = _MenuBllObj.GetUserMenuData(Session("HoCode"), Session("UserCode"), Session("UserName"), "LD", "E", "TM")
 
@@ -82,11 +82,11 @@ Partial Class Laundry_LaundyHome
                 _sbMenu.AppendLine("<li><a href='../Laundry/LaundryHome.aspx'   id='mnuDashboard'>Dashboard</a></li>")
                 For Each rowMenu As DataRow In _dtMenus.Select()
 
-                    _Menuordtopheader = CType(rowMenu("MenuUrl"), String)
+                    _topMenuUrl = CType(rowMenu("MenuUrl"), String)
                     ' Adds Module with "&" when MenuUrl already has a query string, else with "?".
-                    _Menuordtopheader = _Menuordtopheader & If(_Menuordtopheader.IndexOf("?") > -1, "&", "?") & "Module=" & rowMenu("Module")
+                    _topMenuUrl = _topMenuUrl & If(_topMenuUrl.IndexOf("?") > -1, "&", "?") & "Module=" & rowMenu("Module")
                     ' Mid caps the shown name at 38 characters.
-                    _sbMenu.AppendLine("<li><a href='" & _Menuordtopheader & "'  id='" & rowMenu("MenuId") & "' data-index='" & _Menu_idx & "'>" & Mid(rowMenu("MenuName").ToString(), 1, 38) & "</a></li>")
+                    _sbMenu.AppendLine("<li><a href='" & _topMenuUrl & "'  id='" & rowMenu("MenuId") & "' data-index='" & _Menu_idx & "'>" & Mid(rowMenu("MenuName").ToString(), 1, 38) & "</a></li>")
                     _Menu_idx = _Menu_idx + 1
                 Next
                 DivTopMenu.InnerHtml = _sbMenu.ToString
