@@ -194,13 +194,9 @@ Partial Class Laundry_LaundyHome
     Private Sub FillHospitalInfo()
         Try
 
-            Dim _doctorObject As New DoctorBLL
-            Dim _doctorDto As New DoctorDto
             Dim _hospitalBllObj As New HospitalBLL
             Dim _hospitalDtoObj As New HospitalDto
             Dim _multiHospitalBaseObj As New MultiHospitalBLL
-            Dim _specBllObj As New SpecialityBLL
-            Dim _specDtoObj As New SpecialityDto
 
             Dim criteria As New Criteria
 

@@ -45,12 +45,4 @@ Namespace Cylaza.Sysatro.CAS.Core
         End Function
     End Class
 
-    ''' <summary>Created by the master's FillHospitalInfo, which uses none of its members.</summary>
-    Public Class DoctorBLL
-    End Class
-
-    ''' <summary>Created by the master's FillHospitalInfo, which uses none of its members.</summary>
-    Public Class SpecialityBLL
-    End Class
-
 End Namespace
