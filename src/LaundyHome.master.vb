@@ -55,7 +55,6 @@ Partial Class Laundry_LaundyHome
             Session("IndentOutletCode") = Session("OutletCode")
             Session("IndentOutletName") = Session("OutletName")
         Catch ex As Exception
-            Dim _genFn As New GenFunction()
             _genFn.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod.Name & " , Exception: " & _
                                 ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
 
@@ -94,8 +93,6 @@ Partial Class Laundry_LaundyHome
 
             End If
         Catch ex As Exception
-            Dim _genFn As New GenFunction()
-
             _genFn.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod.Name & " , Exception: " & _
                                 ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
         End Try
@@ -179,8 +176,6 @@ Partial Class Laundry_LaundyHome
             ' Always assigned, so an empty or failed menu load leaves the toolbar with no buttons.
             ToolBar1.ToolButtonList = _ToolButtonList
         Catch ex As Exception
-            Dim _genFn As New GenFunction()
-
             _genFn.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod.Name & " , Exception: " & _
                                 ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
             ' Only a menu failure is shown to the user; the other methods only log.
@@ -295,8 +290,6 @@ Partial Class Laundry_LaundyHome
 
 
         Catch ex As Exception
-            Dim _genFn As New GenFunction()
-
             _genFn.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod.Name & " , Exception: " & _
                                 ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
 
