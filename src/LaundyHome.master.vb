@@ -25,7 +25,7 @@ Partial Class Laundry_LaundyHome
             ' only on the first request.
             LoadTopMenu()
             LoadMenu()
-            Dim _dt As New DataTable
+            Dim _dt As DataTable
             Dim _laundryBll As New LaundryBLL
             ' Runs on every request, so the default outlet overwrites any outlet kept in Session.
             ' Only the first row is used, and a null OU_CODE leaves the earlier session values in
@@ -65,7 +65,6 @@ Partial Class Laundry_LaundyHome
     Private Sub LoadTopMenu()
         Dim _dtMenus As DataTable
         Dim _MenuBllObj As New MenuBLL
-        _dtMenus = New DataTable
         Dim _sbMenu As New StringBuilder
         Dim _topMenuUrl As String = ""
         Try
@@ -105,7 +104,6 @@ Partial Class Laundry_LaundyHome
     Private Sub LoadMenu()
         Dim _dtMenus As DataTable
         Dim _MenuBllObj As New MenuBLL
-        _dtMenus = New DataTable
         Dim _sbMenu As New StringBuilder
         Dim _menuUrl As String = ""
 
@@ -190,7 +188,7 @@ Partial Class Laundry_LaundyHome
         Try
 
             Dim _hospitalBllObj As New HospitalBLL
-            Dim _hospitalDtoObj As New HospitalDto
+            Dim _hospitalDtoObj As HospitalDto
             Dim _multiHospitalBaseObj As New MultiHospitalBLL
 
             Dim criteria As New Criteria
@@ -279,7 +277,7 @@ Partial Class Laundry_LaundyHome
             End If
             ' fetch module name
             Dim _moduleDetails As New MenuBLL
-            Dim _dtModule As New DataTable
+            Dim _dtModule As DataTable
             ' The title stays unchanged when the module row is missing or null.
             _dtModule = _moduleDetails.GetModuleName("LD")
             If _dtModule.Rows.Count >= 1 Then
@@ -304,7 +302,7 @@ Partial Class Laundry_LaundyHome
     Private Sub LoadHospital(ByVal Hocode As String)
         Dim _PharmacyStoreBAL As New PharmacyStoreBLL
 
-        Dim _dtHospital As New DataTable
+        Dim _dtHospital As DataTable
         _dtHospital = _PharmacyStoreBAL.GetHospital(Hocode)
         If _dtHospital.Rows.Count > 0 Then
             DdlHospital.DataSource = _dtHospital
