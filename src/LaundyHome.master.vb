@@ -34,11 +34,8 @@ Partial Class Laundry_LaundyHome
 
             If _dt.Rows.Count > 0 Then
                 If Not IsDBNull(_dt.Rows(0).Item("OU_CODE")) Then
-                    If Not IsDBNull(_dt.Rows(0).Item("OU_CODE")) Then
-                        Session.Add("OutletCode", Trim(_dt.Rows(0).Item("OU_CODE")))
-                        Session.Add("OutletName", Trim(_dt.Rows(0).Item("OUC_DESC")))
-                    End If
-
+                    Session.Add("OutletCode", Trim(_dt.Rows(0).Item("OU_CODE")))
+                    Session.Add("OutletName", Trim(_dt.Rows(0).Item("OUC_DESC")))
                 End If
             End If
             Dim setBll As New SettingsBLL
